@@ -1,0 +1,136 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+' Drives Form1 as the program creates it, in run/app as run.sh lays it out, against the database
+' stand-in and the FTP server that run.sh starts. The tests answer each message box themselves.
+Public Class Form1Tests
+    Implements IDisposable
+
+    Private ReadOnly app As String = Application.StartupPath
+    Private ReadOnly ftp As String = Path.Combine(app, "..", "ftp")
+
+    Public Sub New()
+        File.WriteAllText(Path.Combine(app, "versao.log"), "1.0.0")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        My.MySettings.Default.Reload()
+    End Sub
+
+    <Fact>
+    Public Sub StartShowsTheTitleTheInstalledVersionAndTheSettingsFromTheTable()
+        For Each versao As String In {"INO", "IND"}
+            My.MySettings.Default("Versao") = versao
+            Using form As Form1 = Opened()
+                Dim title As String = If(versao = "INO", "INOVAGLASS UPDATER", "BRIROBEX INDUSTRY UPDATER")
+                Assert.Equal(title, form.Text)
+                Assert.Equal(title, form.Label1.Text)
+                Assert.Equal("1.0.0", form.lblBuild.Text)
+                Assert.Equal({"localhost", "ftp://127.0.0.1:2121/info.txt", "ftp://127.0.0.1:2121/changes.txt", "pelvalix", "segredo"},
+                             {"updateServer", "updateFileName", "changesFileName", "updateUserName", "updatePassword"}.Select(
+                                 Function(name) CStr(GetType(Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form))))
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub WithNoDatabaseTheFormShowsItsErrorsAndStillOpens()
+        My.MySettings.Default("ConnectionString") = "Data Source=localhost,1;User ID=pelvalix;Password=pelvalix"
+        Dim form As Form1 = Nothing
+        Dim messages As List(Of String) = Answering(Sub() form = Opened())
+        Assert.Equal(5, messages.Count)
+        Assert.Equal("Erro ao verificar password do servidor de actualizações!", messages(4))
+        Assert.Equal("INOVAGLASS UPDATER", form.Text)
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SearchShowsTheOnlineVersionAndSaysWhenUpToDateOrBlocked()
+        Using form As Form1 = Opened()
+            Assert.Empty(Answering(AddressOf form.Button3.PerformClick))
+            Assert.Contains("Versão 1.0.1", form.RichTextBox1.Text)
+            Assert.Equal("1.0.1", form.lblNewVersion.Text)
+            Assert.True(form.Button2.Enabled)
+        End Using
+
+        File.WriteAllText(Path.Combine(app, "versao.log"), "1.0.1")
+        Using form As Form1 = Opened()
+            Assert.Equal({"O seu software está actualizado!"}, Answering(AddressOf form.Button3.PerformClick))
+            Assert.False(form.Button2.Enabled)
+        End Using
+
+        Dim info As String = Path.Combine(ftp, "info.txt")
+        Dim text As String = File.ReadAllText(info)
+        File.WriteAllText(info, "UPDATES BLOQUEADOS")
+        Try
+            Using form As Form1 = Opened()
+                Assert.Equal({"UPDATES TEMPORARIAMENTE DESACTIVADOS!"}, Answering(AddressOf form.Button3.PerformClick))
+                Assert.False(form.Button2.Enabled)
+            End Using
+        Finally
+            File.WriteAllText(info, text)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UpdateSwapsTheProgramForTheNewOneAndStartsIt()
+        For Each name As String In {"Brirobex Glass.exe", "Brirobex Glass.exe.delete", "LEIAME.txt", "started.log"}
+            File.Delete(Path.Combine(app, name))
+        Next
+        File.Copy(Path.Combine(ftp, "Brirobex Glass.exe.update"), Path.Combine(app, "Brirobex Glass.EXE"), True)
+        Using form As Form1 = Opened()
+            form.Button3.PerformClick()
+            Dim messages As List(Of String) = Answering(AddressOf form.Button2.PerformClick)
+            Assert.Equal(2, messages.Count)
+            Assert.StartsWith("Terminou a actualização", messages(1))
+        End Using
+        Application.DoEvents()
+        Assert.False(File.Exists(Path.Combine(app, "Brirobex Glass.EXE")))
+        Assert.True(File.Exists(Path.Combine(app, "Brirobex Glass.exe.delete")))
+        Assert.Equal(File.ReadAllBytes(Path.Combine(ftp, "Brirobex Glass.exe.update")), File.ReadAllBytes(Path.Combine(app, "Brirobex Glass.exe")))
+        Assert.Equal(File.ReadAllText(Path.Combine(ftp, "LEIAME.txt")), File.ReadAllText(Path.Combine(app, "LEIAME.txt")))
+        Dim started As String = Path.Combine(app, "started.log")
+        For i As Integer = 1 To 100
+            If File.Exists(started) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.EndsWith("Brirobex Glass.exe", File.ReadAllText(started).Trim())
+    End Sub
+
+    <Fact>
+    Public Sub CancelarClosesTheForm()
+        Dim form As Form1 = Opened()
+        form.Button1.PerformClick()
+        Assert.True(form.IsDisposed)
+        Application.DoEvents()
+    End Sub
+
+    Private Function Opened() As Form1
+        Dim form As New Form1
+        form.Show()
+        Return form
+    End Function
+
+    ' Runs the action, answering Yes to each message box that it shows, and returns their texts.
+    Private Function Answering(action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub()
+                For Each box As Form In Application.OpenForms
+                    If box.Modal AndAlso box.DialogResult = DialogResult.None Then
+                        texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                        box.DialogResult = DialogResult.Yes
+                        Exit For
+                    End If
+                Next
+            End Sub
+        timer.Start()
+        action()
+        timer.Dispose()
+        Return texts
+    End Function
+
+End Class
