@@ -25,7 +25,7 @@ mono stubs/SqlServer/$out/SqlServer.exe src/CONFIGURACOES.sql stubs/sample.sql &
 sleep 2
 export MONO_IOMAP=all PATH="$PWD/stubs:$PATH"
 if [ "$1" = test ]; then
-  cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* run/app && cp tests/$out/* run/app
+  cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/* run/app && cp tests/$out/* run/app
   xvfb-run -a mono run/app/xunit.console.exe run/app/PelvaLix.Tests.dll
 else
   mono run/app/PelvaLix.exe
