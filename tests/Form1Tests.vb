@@ -10,12 +10,16 @@ Public Class Form1Tests
 
     Private ReadOnly app As String = Application.StartupPath
     Private ReadOnly ftp As String = Path.Combine(app, "..", "ftp")
+    Private ReadOnly messages As New List(Of String)
+    Private ReadOnly answerer As New Timer With {.Interval = 100}
 
     Public Sub New()
         File.WriteAllText(Path.Combine(app, "versao.log"), "1.0.0")
+        AddHandler answerer.Tick, AddressOf AnswerYes
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        answerer.Dispose()
         My.MySettings.Default.Reload()
     End Sub
 
@@ -38,18 +42,18 @@ Public Class Form1Tests
     <Fact>
     Public Sub WithNoDatabaseTheFormShowsItsErrorsAndStillOpens()
         My.MySettings.Default("ConnectionString") = "Data Source=localhost,1;User ID=pelvalix;Password=pelvalix"
-        Dim form As Form1 = Nothing
-        Dim messages As List(Of String) = Answering(Sub() form = Opened())
-        Assert.Equal(5, messages.Count)
-        Assert.Equal("Erro ao verificar password do servidor de actualizações!", messages(4))
-        Assert.Equal("INOVAGLASS UPDATER", form.Text)
-        form.Dispose()
+        Using form As Form1 = Opened()
+            Assert.Equal(5, messages.Count)
+            Assert.Equal("Erro ao verificar password do servidor de actualizações!", messages(4))
+            Assert.Equal("INOVAGLASS UPDATER", form.Text)
+        End Using
     End Sub
 
     <Fact>
     Public Sub SearchShowsTheOnlineVersionAndSaysWhenUpToDateOrBlocked()
         Using form As Form1 = Opened()
-            Assert.Empty(Answering(AddressOf form.Button3.PerformClick))
+            form.Button3.PerformClick()
+            Assert.Empty(messages)
             Assert.Contains("Versão 1.0.1", form.RichTextBox1.Text)
             Assert.Equal("1.0.1", form.lblNewVersion.Text)
             Assert.True(form.Button2.Enabled)
@@ -57,7 +61,8 @@ Public Class Form1Tests
 
         File.WriteAllText(Path.Combine(app, "versao.log"), "1.0.1")
         Using form As Form1 = Opened()
-            Assert.Equal({"O seu software está actualizado!"}, Answering(AddressOf form.Button3.PerformClick))
+            form.Button3.PerformClick()
+            Assert.Equal({"O seu software está actualizado!"}, messages)
             Assert.False(form.Button2.Enabled)
         End Using
 
@@ -66,7 +71,8 @@ Public Class Form1Tests
         File.WriteAllText(info, "UPDATES BLOQUEADOS")
         Try
             Using form As Form1 = Opened()
-                Assert.Equal({"UPDATES TEMPORARIAMENTE DESACTIVADOS!"}, Answering(AddressOf form.Button3.PerformClick))
+                form.Button3.PerformClick()
+                Assert.Equal({"UPDATES TEMPORARIAMENTE DESACTIVADOS!"}, messages)
                 Assert.False(form.Button2.Enabled)
             End Using
         Finally
@@ -82,11 +88,11 @@ Public Class Form1Tests
         File.Copy(Path.Combine(ftp, "Brirobex Glass.exe.update"), Path.Combine(app, "Brirobex Glass.EXE"), True)
         Using form As Form1 = Opened()
             form.Button3.PerformClick()
-            Dim messages As List(Of String) = Answering(AddressOf form.Button2.PerformClick)
+            form.Button2.PerformClick()
             Assert.Equal(2, messages.Count)
             Assert.StartsWith("Terminou a actualização", messages(1))
         End Using
-        Application.DoEvents()
+        Application.DoEvents() 'takes the quit message that Application.Exit leaves for the next message loop
         Assert.False(File.Exists(Path.Combine(app, "Brirobex Glass.EXE")))
         Assert.True(File.Exists(Path.Combine(app, "Brirobex Glass.exe.delete")))
         Assert.Equal(File.ReadAllBytes(Path.Combine(ftp, "Brirobex Glass.exe.update")), File.ReadAllBytes(Path.Combine(app, "Brirobex Glass.exe")))
@@ -104,33 +110,27 @@ Public Class Form1Tests
         Dim form As Form1 = Opened()
         form.Button1.PerformClick()
         Assert.True(form.IsDisposed)
-        Application.DoEvents()
+        Application.DoEvents() 'takes the quit message that Application.Exit leaves for the next message loop
     End Sub
 
+    ' Opens Form1 as the program does, with no messages yet and each message box to come answered.
     Private Function Opened() As Form1
+        messages.Clear()
+        answerer.Start()
         Dim form As New Form1
         form.Show()
         Return form
     End Function
 
-    ' Runs the action, answering Yes to each message box that it shows, and returns their texts.
-    Private Function Answering(action As Action) As List(Of String)
-        Dim texts As New List(Of String)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub()
-                For Each box As Form In Application.OpenForms
-                    If box.Modal AndAlso box.DialogResult = DialogResult.None Then
-                        texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
-                        box.DialogResult = DialogResult.Yes
-                        Exit For
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        action()
-        timer.Dispose()
-        Return texts
-    End Function
+    ' Answers Yes to the message box that is open, and notes its text.
+    Private Sub AnswerYes(sender As Object, e As EventArgs)
+        For Each box As Form In Application.OpenForms
+            If box.Modal AndAlso box.DialogResult = DialogResult.None Then
+                messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                box.DialogResult = DialogResult.Yes
+                Exit For
+            End If
+        Next
+    End Sub
 
 End Class
