@@ -74,7 +74,7 @@ Partial Class Form1
         Catch ex As Exception
             MsgBox("Erro ao verificar servidor de actualizações!", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
-            sqlConnect.Close()
+            If sqlConnect IsNot Nothing Then sqlConnect.Close()
         End Try
 
         Return returnValue
@@ -105,7 +105,7 @@ Partial Class Form1
         Catch ex As Exception
             MsgBox("Erro ao verificar ficheiro de actualização no servidor de actualizações!", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
-            sqlConnect.Close()
+            If sqlConnect IsNot Nothing Then sqlConnect.Close()
         End Try
 
         Return returnValue
@@ -136,7 +136,7 @@ Partial Class Form1
         Catch ex As Exception
             MsgBox("Erro ao verificar ficheiro de alterações no servidor de actualizações!", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
-            sqlConnect.Close()
+            If sqlConnect IsNot Nothing Then sqlConnect.Close()
         End Try
 
         Return returnValue
@@ -167,7 +167,7 @@ Partial Class Form1
         Catch ex As Exception
             MsgBox("Erro ao verificar utilizador do servidor de actualizações!", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
-            sqlConnect.Close()
+            If sqlConnect IsNot Nothing Then sqlConnect.Close()
         End Try
 
         Return returnValue
@@ -198,7 +198,7 @@ Partial Class Form1
         Catch ex As Exception
             MsgBox("Erro ao verificar password do servidor de actualizações!", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
-            sqlConnect.Close()
+            If sqlConnect IsNot Nothing Then sqlConnect.Close()
         End Try
 
         Return returnValue
@@ -312,7 +312,7 @@ Partial Class Form1
 
                 If newVersionExist Then
                     If MsgBox("Existe uma nova actualização do programa." & vbNewLine & vbNewLine & _
-                    "Deseja efectuar a actualização agora ?", vbYesNo + vbCritical + vbQuestion, Application.ProductName) = vbYes Then
+                    "Deseja efectuar a actualização agora ?", vbYesNo + vbQuestion, Application.ProductName) = vbYes Then
                         'fechar o application
 
                         Application.DoEvents()

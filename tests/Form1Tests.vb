@@ -40,13 +40,15 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub WithNoDatabaseTheFormShowsItsErrorsAndStillOpens()
-        My.MySettings.Default("ConnectionString") = "Data Source=localhost,1;User ID=pelvalix;Password=pelvalix"
-        Using form As Form1 = Opened()
-            Assert.Equal(5, messages.Count)
-            Assert.Equal("Erro ao verificar password do servidor de actualizações!", messages(4))
-            Assert.Equal("INOVAGLASS UPDATER", form.Text)
-        End Using
+    Public Sub WithNoDatabaseOrAMistypedConnectionStringTheFormShowsItsErrorsAndStillOpens()
+        For Each connection As String In {"Data Source=localhost,1;User ID=pelvalix;Password=pelvalix", "Data Source=localhost;User ID=pelvalix;Pasword=pelvalix"}
+            My.MySettings.Default("ConnectionString") = connection
+            Using form As Form1 = Opened()
+                Assert.Equal(5, messages.Count)
+                Assert.Equal("Erro ao verificar password do servidor de actualizações!", messages(4))
+                Assert.Equal("INOVAGLASS UPDATER", form.Text)
+            End Using
+        Next
     End Sub
 
     <Fact>
