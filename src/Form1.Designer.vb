@@ -23,30 +23,30 @@ Partial Class Form1
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lblTitle = New System.Windows.Forms.Label()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
         Me.lblBuild = New System.Windows.Forms.ToolStripStatusLabel()
         Me.ToolStripStatusLabel3 = New System.Windows.Forms.ToolStripStatusLabel()
         Me.ToolStripStatusLabel2 = New System.Windows.Forms.ToolStripStatusLabel()
         Me.lblNewVersion = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.Button2 = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
-        Me.RichTextBox1 = New System.Windows.Forms.RichTextBox()
-        Me.Button3 = New System.Windows.Forms.Button()
+        Me.btnUpdate = New System.Windows.Forms.Button()
+        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.rtbChanges = New System.Windows.Forms.RichTextBox()
+        Me.btnSearch = New System.Windows.Forms.Button()
         Me.StatusStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
-        'Label1
+        'lblTitle
         '
-        Me.Label1.BackColor = System.Drawing.Color.Transparent
-        Me.Label1.Font = New System.Drawing.Font("AvantGarde Md BT", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label1.Location = New System.Drawing.Point(12, 18)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(592, 22)
-        Me.Label1.TabIndex = 1
-        Me.Label1.Text = "PELVALIX"
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.lblTitle.BackColor = System.Drawing.Color.Transparent
+        Me.lblTitle.Font = New System.Drawing.Font("AvantGarde Md BT", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblTitle.Location = New System.Drawing.Point(12, 18)
+        Me.lblTitle.Name = "lblTitle"
+        Me.lblTitle.Size = New System.Drawing.Size(592, 22)
+        Me.lblTitle.TabIndex = 1
+        Me.lblTitle.Text = "PELVALIX"
+        Me.lblTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'StatusStrip1
         '
@@ -91,43 +91,43 @@ Partial Class Form1
         Me.lblNewVersion.Size = New System.Drawing.Size(10, 17)
         Me.lblNewVersion.Text = " "
         '
-        'Button2
+        'btnUpdate
         '
-        Me.Button2.Enabled = False
-        Me.Button2.Location = New System.Drawing.Point(394, 329)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(102, 30)
-        Me.Button2.TabIndex = 3
-        Me.Button2.Text = "Actualizar"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.btnUpdate.Enabled = False
+        Me.btnUpdate.Location = New System.Drawing.Point(394, 329)
+        Me.btnUpdate.Name = "btnUpdate"
+        Me.btnUpdate.Size = New System.Drawing.Size(102, 30)
+        Me.btnUpdate.TabIndex = 3
+        Me.btnUpdate.Text = "Actualizar"
+        Me.btnUpdate.UseVisualStyleBackColor = True
         '
-        'Button1
+        'btnCancel
         '
-        Me.Button1.Location = New System.Drawing.Point(502, 329)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(102, 30)
-        Me.Button1.TabIndex = 4
-        Me.Button1.Text = "Cancelar"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnCancel.Location = New System.Drawing.Point(502, 329)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(102, 30)
+        Me.btnCancel.TabIndex = 4
+        Me.btnCancel.Text = "Cancelar"
+        Me.btnCancel.UseVisualStyleBackColor = True
         '
-        'RichTextBox1
+        'rtbChanges
         '
-        Me.RichTextBox1.Location = New System.Drawing.Point(12, 60)
-        Me.RichTextBox1.Name = "RichTextBox1"
-        Me.RichTextBox1.ReadOnly = True
-        Me.RichTextBox1.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.Vertical
-        Me.RichTextBox1.Size = New System.Drawing.Size(592, 254)
-        Me.RichTextBox1.TabIndex = 5
-        Me.RichTextBox1.Text = ""
+        Me.rtbChanges.Location = New System.Drawing.Point(12, 60)
+        Me.rtbChanges.Name = "rtbChanges"
+        Me.rtbChanges.ReadOnly = True
+        Me.rtbChanges.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.Vertical
+        Me.rtbChanges.Size = New System.Drawing.Size(592, 254)
+        Me.rtbChanges.TabIndex = 5
+        Me.rtbChanges.Text = ""
         '
-        'Button3
+        'btnSearch
         '
-        Me.Button3.Location = New System.Drawing.Point(12, 329)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(154, 30)
-        Me.Button3.TabIndex = 6
-        Me.Button3.Text = "Procurar actualizações"
-        Me.Button3.UseVisualStyleBackColor = True
+        Me.btnSearch.Location = New System.Drawing.Point(12, 329)
+        Me.btnSearch.Name = "btnSearch"
+        Me.btnSearch.Size = New System.Drawing.Size(154, 30)
+        Me.btnSearch.TabIndex = 6
+        Me.btnSearch.Text = "Procurar actualizações"
+        Me.btnSearch.UseVisualStyleBackColor = True
         '
         'Form1
         '
@@ -136,12 +136,12 @@ Partial Class Form1
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.BackgroundImage = My.Resources.Resources.NewGreen
         Me.ClientSize = New System.Drawing.Size(616, 390)
-        Me.Controls.Add(Me.Button3)
-        Me.Controls.Add(Me.RichTextBox1)
-        Me.Controls.Add(Me.Button1)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.btnSearch)
+        Me.Controls.Add(Me.rtbChanges)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btnUpdate)
         Me.Controls.Add(Me.StatusStrip1)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblTitle)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
@@ -154,16 +154,16 @@ Partial Class Form1
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents Label1 As Label
+    Friend WithEvents lblTitle As Label
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents lblBuild As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents Button2 As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents btnUpdate As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents rtbChanges As System.Windows.Forms.RichTextBox
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents lblNewVersion As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents btnSearch As System.Windows.Forms.Button
 
 End Class

@@ -293,7 +293,7 @@ Partial Class Form1
 
                 'Adicionação do ficheiro changelog
                 txtChanges = MyWebClient.DownloadString(changesFileName.ToString)
-                RichTextBox1.Text = txtChanges
+                rtbChanges.Text = txtChanges
 
                 'Verificação
                 txtInfoArray = txtInfo.Split("|")
@@ -468,7 +468,7 @@ Partial Class Form1
 
                 'Adicionação do ficheiro changelog
                 txtChanges = MyWebClient.DownloadString(changesFileName.ToString)
-                RichTextBox1.Text = txtChanges
+                rtbChanges.Text = txtChanges
 
                 'Verificação
                 txtInfoArray = txtInfo.Split("|")
@@ -486,9 +486,9 @@ Partial Class Form1
                 If StrComp(VersaoActual, VersaoOnline) <> 0 Then newVersionExist = True
 
                 If newVersionExist = True Then
-                    Button2.Enabled = True
+                    btnUpdate.Enabled = True
                 Else
-                    Button2.Enabled = False
+                    btnUpdate.Enabled = False
                     MsgBox("O seu software está actualizado!", vbInformation, Application.ProductName)
 
                 End If
@@ -505,12 +505,12 @@ Partial Class Form1
 
 #Region "Botões/Events"
 
-    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
+    Private Sub btnUpdate_Click(sender As System.Object, e As System.EventArgs) Handles btnUpdate.Click
         'Procurar e Fazer Updates Aplicação
         CheckUpdate()
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+    Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
         Application.Exit()
     End Sub
 
@@ -519,19 +519,19 @@ Partial Class Form1
         'Alterar texto do LABEL de acordo com a versão selectionada
         Select Case My.Settings.Versao
             Case "INO"
-                Label1.Text = "INOVAGLASS UPDATER"
+                lblTitle.Text = "INOVAGLASS UPDATER"
                 Me.Text = "INOVAGLASS UPDATER"
             Case "IOP"
-                Label1.Text = "BRIROBEX OPTIMIZER PREMIUM UPDATER"
+                lblTitle.Text = "BRIROBEX OPTIMIZER PREMIUM UPDATER"
                 Me.Text = "BRIROBEX OPTIMIZER PREMIUM UPDATER"
             Case "IOS"
-                Label1.Text = "BRIROBEX OPTIMIZER STANDARD UPDATER"
+                lblTitle.Text = "BRIROBEX OPTIMIZER STANDARD UPDATER"
                 Me.Text = "BRIROBEX OPTIMIZER STANDARD UPDATER"
             Case "IOB"
-                Label1.Text = "BRIROBEX OPTIMIZER BASIC UPDATER"
+                lblTitle.Text = "BRIROBEX OPTIMIZER BASIC UPDATER"
                 Me.Text = "BRIROBEX OPTIMIZER BASIC UPDATER"
             Case "IND"
-                Label1.Text = "BRIROBEX INDUSTRY UPDATER"
+                lblTitle.Text = "BRIROBEX INDUSTRY UPDATER"
                 Me.Text = "BRIROBEX INDUSTRY UPDATER"
         End Select
 
@@ -540,7 +540,7 @@ Partial Class Form1
 
     End Sub
 
-    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
+    Private Sub btnSearch_Click(sender As System.Object, e As System.EventArgs) Handles btnSearch.Click
         'Proucar Updates para o software
         ProcuraUpdates()
     End Sub

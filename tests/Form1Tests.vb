@@ -30,7 +30,7 @@ Public Class Form1Tests
             Using form As Form1 = Opened()
                 Dim title As String = If(versao = "INO", "INOVAGLASS UPDATER", "BRIROBEX INDUSTRY UPDATER")
                 Assert.Equal(title, form.Text)
-                Assert.Equal(title, form.Label1.Text)
+                Assert.Equal(title, form.lblTitle.Text)
                 Assert.Equal("1.0.0", form.lblBuild.Text)
                 Assert.Equal({"localhost", "ftp://127.0.0.1:2121/info.txt", "ftp://127.0.0.1:2121/changes.txt", "pelvalix", "segredo"},
                              {"updateServer", "updateFileName", "changesFileName", "updateUserName", "updatePassword"}.Select(
@@ -54,18 +54,18 @@ Public Class Form1Tests
     <Fact>
     Public Sub SearchShowsTheOnlineVersionAndSaysWhenUpToDateOrBlocked()
         Using form As Form1 = Opened()
-            form.Button3.PerformClick()
+            form.btnSearch.PerformClick()
             Assert.Empty(messages)
-            Assert.Contains("Versão 1.0.1", form.RichTextBox1.Text)
+            Assert.Contains("Versão 1.0.1", form.rtbChanges.Text)
             Assert.Equal("1.0.1", form.lblNewVersion.Text)
-            Assert.True(form.Button2.Enabled)
+            Assert.True(form.btnUpdate.Enabled)
         End Using
 
         File.WriteAllText(Path.Combine(app, "versao.log"), "1.0.1")
         Using form As Form1 = Opened()
-            form.Button3.PerformClick()
+            form.btnSearch.PerformClick()
             Assert.Equal({"O seu software está actualizado!"}, messages)
-            Assert.False(form.Button2.Enabled)
+            Assert.False(form.btnUpdate.Enabled)
         End Using
 
         Dim info As String = Path.Combine(ftp, "info.txt")
@@ -73,9 +73,9 @@ Public Class Form1Tests
         File.WriteAllText(info, "UPDATES BLOQUEADOS")
         Try
             Using form As Form1 = Opened()
-                form.Button3.PerformClick()
+                form.btnSearch.PerformClick()
                 Assert.Equal({"UPDATES TEMPORARIAMENTE DESACTIVADOS!"}, messages)
-                Assert.False(form.Button2.Enabled)
+                Assert.False(form.btnUpdate.Enabled)
             End Using
         Finally
             File.WriteAllText(info, text)
@@ -89,8 +89,8 @@ Public Class Form1Tests
         Next
         File.Copy(Path.Combine(ftp, "Brirobex Glass.exe.update"), Path.Combine(app, "Brirobex Glass.EXE"), True)
         Using form As Form1 = Opened()
-            form.Button3.PerformClick()
-            form.Button2.PerformClick()
+            form.btnSearch.PerformClick()
+            form.btnUpdate.PerformClick()
             Assert.Equal(2, messages.Count)
             Assert.StartsWith("Terminou a actualização", messages(1))
         End Using
@@ -110,7 +110,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub CancelarClosesTheForm()
         Dim form As Form1 = Opened()
-        form.Button1.PerformClick()
+        form.btnCancel.PerformClick()
         Assert.True(form.IsDisposed)
         Application.DoEvents() 'takes the quit message that Application.Exit leaves for the next message loop
     End Sub
