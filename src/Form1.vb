@@ -4,18 +4,12 @@ Partial Class Form1
 
 #Region "Declarations"
 
-    Dim BD_updateServer As String = CType(Get_BD_updateServer(), String)
-    Dim BD_updateFileName As String = CType(Get_BD_updateFileName(), String)
-    Dim BD_changesFileName As String = CType(Get_BD_changesFileName(), String)
-    Dim BD_updateUserName As String = CType(Get_BD_updateUserName(), String)
-    Dim BD_updatePassword As String = SimpleCrypt(CType(Get_BD_updatePassword(), String))
-
     'Strings d)s Settings
-    Private updateServer As String = BD_updateServer
-    Private updateFileName As String = BD_updateFileName
-    Private changesFileName As String = BD_changesFileName
-    Private updateUserName As String = BD_updateUserName
-    Private updatePassword As String = BD_updatePassword
+    Private updateServer As String = Get_BD_updateServer()
+    Private updateFileName As String = Get_BD_updateFileName()
+    Private changesFileName As String = Get_BD_changesFileName()
+    Private updateUserName As String = Get_BD_updateUserName()
+    Private updatePassword As String = SimpleCrypt(Get_BD_updatePassword())
 
     Private msgboxTitle As String = "Actualização da Aplicação"
     Private connTimeout As Integer = 8000 '8 segundos
@@ -251,24 +245,24 @@ Partial Class Form1
         'Selecionar versão
         Select Case My.Settings.Versao
             Case "INO" 'BrirobexGlass
-                appFullName = Application.StartupPath.ToString + "\Brirobex Glass.EXE"
-                appDirectory = Application.StartupPath.ToString + "\"
+                appFullName = Application.StartupPath + "\Brirobex Glass.EXE"
+                appDirectory = Application.StartupPath + "\"
                 appName = "Brirobex Glass"
             Case "IOP" 'Brirobex Optimizer Premium
-                appFullName = Application.StartupPath.ToString + "\BrirobexOptimizer.EXE"
-                appDirectory = Application.StartupPath.ToString + "\"
+                appFullName = Application.StartupPath + "\BrirobexOptimizer.EXE"
+                appDirectory = Application.StartupPath + "\"
                 appName = "BrirobexOptimizer"
             Case "IOS" 'Brirobex Optimizer Standard
-                appFullName = Application.StartupPath.ToString + "\BrirobexOptimizer.EXE"
-                appDirectory = Application.StartupPath.ToString + "\"
+                appFullName = Application.StartupPath + "\BrirobexOptimizer.EXE"
+                appDirectory = Application.StartupPath + "\"
                 appName = "BrirobexOptimizer"
             Case "IOB" 'Brirobex Optimizer Basic
-                appFullName = Application.StartupPath.ToString + "\BrirobexOptimizer.EXE"
-                appDirectory = Application.StartupPath.ToString + "\"
+                appFullName = Application.StartupPath + "\BrirobexOptimizer.EXE"
+                appDirectory = Application.StartupPath + "\"
                 appName = "BrirobexOptimizer"
             Case "IND" 'Brirobex Industry
-                appFullName = Application.StartupPath.ToString + "\Brirobex Industry.EXE"
-                appDirectory = Application.StartupPath.ToString + "\"
+                appFullName = Application.StartupPath + "\Brirobex Industry.EXE"
+                appDirectory = Application.StartupPath + "\"
                 appName = "Brirobex Industry"
         End Select
 
@@ -289,23 +283,23 @@ Partial Class Form1
 
                 MyWebClient.Credentials = myCredentials
 
-                txtInfo = MyWebClient.DownloadString(updateFileName.ToString)
+                txtInfo = MyWebClient.DownloadString(updateFileName)
 
                 'Adicionação do ficheiro changelog
-                txtChanges = MyWebClient.DownloadString(changesFileName.ToString)
+                txtChanges = MyWebClient.DownloadString(changesFileName)
                 rtbChanges.Text = txtChanges
 
                 'Verificação
                 txtInfoArray = txtInfo.Split("|")
                 Dim VersaoActual As String = lblBuild.Text
-                Dim VersaoOnline As String = txtInfoArray(0).ToString
+                Dim VersaoOnline As String = txtInfoArray(0)
 
                 If VersaoOnline = "UPDATES BLOQUEADOS" Then
                     MsgBox("UPDATES TEMPORARIAMENTE DESACTIVADOS!", vbInformation, Application.ProductName)
                     Return
                 End If
 
-                lblNewVersion.Text = txtInfoArray(0).ToString
+                lblNewVersion.Text = txtInfoArray(0)
 
                 Dim newVersionExist As Boolean = False
                 If StrComp(VersaoActual, VersaoOnline) <> 0 Then newVersionExist = True
@@ -333,7 +327,7 @@ Partial Class Form1
 
                         'FICHEIRO Principal
                         Dim fName As String = txtInfoArray(1).Substring(txtInfoArray(1).LastIndexOf("/") + 1)
-                        My.Computer.Network.DownloadFile(txtInfoArray(1).ToString, appDirectory & fName, updateUserName, updatePassword, False, connTimeout, True)
+                        My.Computer.Network.DownloadFile(txtInfoArray(1), appDirectory & fName, updateUserName, updatePassword, False, connTimeout, True)
 
                         'FICHEIROS DEMAIS
                         '//Para haver mais ficheiros a fazer DOWNLOAD do FTP, basta ir ao array txtInfoArray
@@ -426,24 +420,24 @@ Partial Class Form1
         'Selecionar versão
         Select Case My.Settings.Versao
             Case "INO" 'BrirobexGlass
-                appFullName = Application.StartupPath.ToString + "\Brirobex Glass.EXE"
-                appDirectory = Application.StartupPath.ToString + "\"
+                appFullName = Application.StartupPath + "\Brirobex Glass.EXE"
+                appDirectory = Application.StartupPath + "\"
                 appName = "Brirobex Glass"
             Case "IOP" 'Brirobex Optimizer Premium
-                appFullName = Application.StartupPath.ToString + "\BrirobexOptimizer.EXE"
-                appDirectory = Application.StartupPath.ToString + "\"
+                appFullName = Application.StartupPath + "\BrirobexOptimizer.EXE"
+                appDirectory = Application.StartupPath + "\"
                 appName = "BrirobexOptimizer"
             Case "IOS" 'Brirobex Optimizer Standard
-                appFullName = Application.StartupPath.ToString + "\BrirobexOptimizer.EXE"
-                appDirectory = Application.StartupPath.ToString + "\"
+                appFullName = Application.StartupPath + "\BrirobexOptimizer.EXE"
+                appDirectory = Application.StartupPath + "\"
                 appName = "BrirobexOptimizer"
             Case "IOB" 'Brirobex Optimizer Basic
-                appFullName = Application.StartupPath.ToString + "\BrirobexOptimizer.EXE"
-                appDirectory = Application.StartupPath.ToString + "\"
+                appFullName = Application.StartupPath + "\BrirobexOptimizer.EXE"
+                appDirectory = Application.StartupPath + "\"
                 appName = "BrirobexOptimizer"
             Case "IND" 'Brirobex Industry
-                appFullName = Application.StartupPath.ToString + "\Brirobex Industry.EXE"
-                appDirectory = Application.StartupPath.ToString + "\"
+                appFullName = Application.StartupPath + "\Brirobex Industry.EXE"
+                appDirectory = Application.StartupPath + "\"
                 appName = "Brirobex Industry"
         End Select
 
@@ -464,23 +458,23 @@ Partial Class Form1
 
                 MyWebClient.Credentials = myCredentials
 
-                txtInfo = MyWebClient.DownloadString(updateFileName.ToString)
+                txtInfo = MyWebClient.DownloadString(updateFileName)
 
                 'Adicionação do ficheiro changelog
-                txtChanges = MyWebClient.DownloadString(changesFileName.ToString)
+                txtChanges = MyWebClient.DownloadString(changesFileName)
                 rtbChanges.Text = txtChanges
 
                 'Verificação
                 txtInfoArray = txtInfo.Split("|")
                 Dim VersaoActual As String = lblBuild.Text
-                Dim VersaoOnline As String = txtInfoArray(0).ToString
+                Dim VersaoOnline As String = txtInfoArray(0)
 
                 If VersaoOnline = "UPDATES BLOQUEADOS" Then
                     MsgBox("UPDATES TEMPORARIAMENTE DESACTIVADOS!", vbInformation, Application.ProductName)
                     Return
                 End If
 
-                lblNewVersion.Text = txtInfoArray(0).ToString
+                lblNewVersion.Text = txtInfoArray(0)
 
                 Dim newVersionExist As Boolean = False
                 If StrComp(VersaoActual, VersaoOnline) <> 0 Then newVersionExist = True
