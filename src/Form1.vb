@@ -210,7 +210,7 @@ Partial Class Form1
 
         Try
             Dim folder As String = IO.Path.GetDirectoryName(FileName)
-            Dim filePath As String = Dir(FileName, 0)
+            Dim filePath As String = Dir(FileName, FileAttribute.Normal)
             Do Until filePath = ""
                 Try
                     IO.File.Delete(IO.Path.Combine(folder, filePath))
@@ -367,7 +367,7 @@ Partial Class Form1
                                 Application.DoEvents()
 
                                 'Registo de Ficheiros em uso para o funcionamento do Optimizador DX
-                                Dim REGSVR_Optimal2Dx As String = "REGSVR32 /S " & Chr(34) & Application.StartupPath & "\OPTIMAL2DX.DLL" & Chr(34)
+                                Dim REGSVR_Optimal2Dx As String = "REGSVR32 /S " & ControlChars.Quote & Application.StartupPath & "\OPTIMAL2DX.DLL" & ControlChars.Quote
 
                                 Try
                                     Select Case My.Settings.Versao
@@ -410,7 +410,7 @@ Partial Class Form1
             End If
 
         Catch ex As Exception
-            system.windows.forms.MessageBox.Show("Ocorreu um erro na actualização do ficheiro. Mensagem original: " & ex.message, msgboxTitle, system.windows.forms.messageboxbuttons.ok, system.windows.forms.messageboxicon.error)
+            MessageBox.Show("Ocorreu um erro na actualização do ficheiro. Mensagem original: " & ex.Message, msgboxTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -479,7 +479,7 @@ Partial Class Form1
                 Dim newVersionExist As Boolean = False
                 If StrComp(VersaoActual, VersaoOnline) <> 0 Then newVersionExist = True
 
-                If newVersionExist = True Then
+                If newVersionExist Then
                     btnUpdate.Enabled = True
                 Else
                     btnUpdate.Enabled = False
@@ -490,7 +490,7 @@ Partial Class Form1
             End If
 
         Catch ex As Exception
-            system.windows.forms.MessageBox.Show("Ocorreu um erro na actualização do ficheiro. Mensagem original: " & ex.message, msgboxTitle, system.windows.forms.messageboxbuttons.ok, system.windows.forms.messageboxicon.error)
+            MessageBox.Show("Ocorreu um erro na actualização do ficheiro. Mensagem original: " & ex.Message, msgboxTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
